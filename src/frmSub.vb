@@ -1,0 +1,2 @@
+Public Class frmSub
+End Class
