@@ -237,18 +237,12 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub SendNeedsTextAndTheLoggersTextBox()
-        Program().Show()
-        logger = New Logger32.Logger32
-        logger.Show()
-        Program().sndText.Text = "599 TU"
-        Program().Command1.PerformClick()
-        Program().Close()
-        logger.Close()
+    Sub EmptyTextIsNotSent()
         Start()
         WaitFor(Function() Logger32TextBoxhWnd <> IntPtr.Zero)
+        logger.TextBox.Text = "QRZ?"
         Program().Command1.PerformClick()
-        Assert.Equal("", logger.TextBox.Text)
+        Assert.Equal("QRZ?", logger.TextBox.Text)
     End Sub
 
     <Fact>
@@ -330,9 +324,11 @@ Public Class JobTests
         Program().NarrowToolStripMenuItem.PerformClick()
         Assert.Equal({False, False, True}, {Program().WideToolStripMenuItem.Checked, Program().MiddleToolStripMenuItem.Checked, Program().NarrowToolStripMenuItem.Checked})
         Assert.Equal(245, Grid().Width)
-        Program().NarrowToolStripMenuItem.PerformClick()
+        Program().WideToolStripMenuItem.PerformClick()
         Assert.False(Program().NarrowToolStripMenuItem.Checked)
-        Assert.Equal(245, Grid().Width)
+        Program().WideToolStripMenuItem.PerformClick()
+        Assert.False(Program().WideToolStripMenuItem.Checked)
+        Assert.Equal(335, Grid().Width)
         Program().WideToolStripMenuItem.PerformClick()
         Program().Close()
         Program().Show()
