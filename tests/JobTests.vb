@@ -143,6 +143,14 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Sub LoggerOpenedLaterIsFoundByTheNextSearch()
+        Program().Show()
+        logger = New Logger32.Logger32
+        logger.Show()
+        WaitFor(Function() Connected)
+    End Sub
+
+    <Fact>
     Sub RejectedNamesAreRetriedUpToTheFifth()
         Start(2)
         Assert.Equal("Connected to Logger32 using RegisteredWindowsMessage: Logger32 3", Program().Label2.Text)

@@ -78,7 +78,7 @@ Public Class Logger32
 
     Public Sub New()
         Text = "Logger32"
-        Size = New Size(340, 300)
+        Size = New Size(340, 450)
         StartPosition = FormStartPosition.Manual
         Location = New Point(400, 100)
         Dim bar As New FlowLayoutPanel With {.Dock = DockStyle.Top, .Height = 100}
