@@ -240,6 +240,10 @@ Public Class frmMain
             Label4.Text = "File not selected"
             Exit Sub
         End If
+        If Not System.IO.File.Exists(fileName) Then
+            Label4.Text = FileTitle & " not found"
+            Exit Sub
+        End If
         foundFlag = False
         ' Encoding.Default is the system ANSI code page here.
         Using FileReader As New System.IO.StreamReader(fileName, System.Text.Encoding.Default)

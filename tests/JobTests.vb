@@ -219,6 +219,15 @@ Public Class JobTests
         Start()
         LogCall("W1AW")
         WaitFor(Function() Program().Label4.Text = "File not selected")
+        ' A list moved away after it was chosen.
+        Program().Close()
+        UseList("W1AW")
+        IO.File.Delete(list)
+        Connected = False
+        Program().Show()
+        WaitFor(Function() Connected)
+        LogCall("W1AW")
+        WaitFor(Function() Program().Label4.Text = IO.Path.GetFileName(list) & " not found")
     End Sub
 
     <Fact>
