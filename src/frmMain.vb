@@ -179,11 +179,9 @@ Public Class frmMain
     ''' they are chosen, not here.
     ''' </summary>
     Private Sub frmMain_FormClosed(eventSender As Object, eventArgs As FormClosedEventArgs) Handles MyBase.FormClosed
-        Dim tBuffer As String
         ' Only a connected logger is told to stop sending events.
         If Connected Then   ' if I am connected to Logger32
-            tBuffer = 0
-            SendMessage(L32hWnd, L32Msg, 4, tBuffer)  ' tell it to send me no more events
+            SendMessage(L32hWnd, L32Msg, 4, "0")  ' tell it to send me no more events
         End If
         ' save settings
         My.Settings.FilaName = fileName
@@ -297,14 +295,11 @@ Public Class frmMain
     ''' fifth.
     ''' </summary>
     Private Sub Timer_Tick(eventSender As Object, eventArgs As EventArgs) Handles Timer.Tick
-        Dim className As String
-
         ' isLogger32There and rejectRetry must stay different, or a retry would be taken for the
         ' window search.
         If Timer.Interval = isLogger32There Then
-            className = Nothing
             ' A null class name makes FindWindow match on the window title alone.
-            L32hWnd = FindWindow(className, "Logger32")
+            L32hWnd = FindWindow(Nothing, "Logger32")
             If L32hWnd = 0 Then
                 Exit Sub
             End If
