@@ -269,7 +269,6 @@ Public Class frmMain
                     ElseIf n = 30 Then
                         Exit Do
                     End If
-                Else
                 End If
             Loop
             ' Focus goes back to the logger in both branches so typing carries on there.
